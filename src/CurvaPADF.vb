@@ -40,11 +40,11 @@ Public Class CurvaPADF
         ' Areas outside the curve take the end value rather than extrapolating.
         If Area < getValor(Fila.Area, 0) Then Return getValor(fila, 0)
 
-        If Area >= getValor(Fila.Area, Me.Count - 1) Then Return getValor(fila, Me.Count - 1)
+        If Area >= getValor(Fila.Area, Me.Count) Then Return getValor(fila, Me.Count)
 
         Dim areaIzq, areaDer, precIzq, precDer As Double
 
-        For i As Integer = 2 To Me.Count
+        For i As Integer = 1 To Me.Count
             If getValor(Fila.Area, i) >= Area Then
                 areaIzq = getValor(Fila.Area, i - 1)
                 areaDer = getValor(Fila.Area, i)
