@@ -101,17 +101,19 @@ Public Class frmPpal
                             GPic.DibujaAPictureBox(PictureBox1)
                         End If
                     Else
-                        MsgBox(My.Resources.ejecucionInterrumpida, MsgBoxStyle.Exclamation, My.Resources.cancelado)
                         Exit For
                     End If
                 Next t
-                ' Also leaves the outer loop, so the interrupted message appears once.
+                ' Also leaves the outer loop.
                 If Not ejecutar Then Exit For
             Next q
             ' Close runs after a cancel too, so the file keeps the scenarios already added.
             ameS.Close()
             If ejecutar Then
                 MsgBox(My.Resources.ameTerminado, MsgBoxStyle.Information, My.Resources.terminado)
+            Else
+                ' Shown here, so that a cancel during the last storm of a curve is reported too.
+                MsgBox(My.Resources.ejecucionInterrumpida, MsgBoxStyle.Exclamation, My.Resources.cancelado)
             End If
             ProgressBar1.Value = 0
             btnCancela.Visible = False
