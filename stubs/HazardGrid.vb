@@ -5,7 +5,6 @@ Imports WELTEZO.FileTypes
 
 Namespace WELTEZO.HazardGrid
     Public Class ModGRN
-        Public Variable As Enumeraciones.TipoVariable
         Public Nx, Ny As Integer
         Public Xmin, Xmax, Ymin, Ymax As Double
         Public Zlo, Zhi As Double
@@ -13,7 +12,6 @@ Namespace WELTEZO.HazardGrid
 
         ' Nodes 1 To nx and 1 To ny, node 1 at xmin (ymin) and node nx (ny) at xmax (ymax); every Z starts at 0.
         Public Sub New(ByVal variable As Enumeraciones.TipoVariable, ByVal nx As Integer, ByVal ny As Integer, ByVal xmin As Double, ByVal xmax As Double, ByVal ymin As Double, ByVal ymax As Double, ByVal zlo As Double, ByVal zhi As Double)
-            Me.Variable = variable
             Me.Nx = nx
             Me.Ny = ny
             Me.Xmin = xmin
@@ -62,18 +60,14 @@ Namespace WELTEZO.HazardGrid
     End Class
 
     Public Class GridHeader
-        Public Nx, Ny As Integer
-        Public Xlo, Xhi, Ylo, Yhi, Zlo, Zhi As Double
+        Public Xlo, Xhi, Ylo, Yhi As Double
 
+        ' The node counts and the Z range are not kept: nothing reads them back.
         Public Sub FillGridHeader(ByVal nx As Integer, ByVal ny As Integer, ByVal xlo As Double, ByVal xhi As Double, ByVal ylo As Double, ByVal yhi As Double, ByVal zlo As Double, ByVal zhi As Double)
-            Me.Nx = nx
-            Me.Ny = ny
             Me.Xlo = xlo
             Me.Xhi = xhi
             Me.Ylo = ylo
             Me.Yhi = yhi
-            Me.Zlo = zlo
-            Me.Zhi = zhi
         End Sub
 
         ' Width in metres at the header's middle latitude.

@@ -25,7 +25,13 @@ Public Class GeneraTormentaTests
     Public Sub LaTormentaSigueLasIsoyetasDentroDelShapeYCeroFuera()
         Dim shp As Shape = Triangulo()
         Dim gen As New GeneraTormenta With {.curva = CurvaDePrueba()}
+        ' frmPpal's progress bar takes one step an Avance event: 2·Nx·Ny + NSimulaciones a storm.
+        Dim avances As Integer = 0
+        Dim cuenta As GeneraTormenta.AvanceEventHandler = Sub(n) avances += n
+        AddHandler GeneraTormenta.Avance, cuenta
         Dim exacta As EscenarioNormal = gen.generaTormenta(shp, 11, 11, 0.5, 0, 3, "exacta")
+        RemoveHandler GeneraTormenta.Avance, cuenta
+        Assert.Equal(2 * 11 * 11 + 3, avances)
         Dim dispersa As EscenarioNormal = gen.generaTormenta(shp, 11, 11, 0.5, 0.2, 400, "dispersa")
         Dim iMin As Double = gen.curva.getValor(CurvaPADF.Fila.Isoyeta, gen.curva.Count)
         Dim iMax As Double = gen.curva.getValor(CurvaPADF.Fila.Isoyeta, 0)
