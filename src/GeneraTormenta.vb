@@ -108,7 +108,7 @@ Public Class GeneraTormenta
     ''' </summary>
     Public Function GeneraDesviacionNormal(ByVal media As Double, ByVal cv As Double)
         Dim rnd1, rnd2, unif As Double
-        rnd1 = Rnd()
+        rnd1 = 1 - Rnd()
         rnd2 = Rnd()
         ' Box–Muller gives a standard normal value from two uniform draws.
         unif = Sqrt(-2 * Log(rnd1)) * Cos(2 * PI * rnd2)

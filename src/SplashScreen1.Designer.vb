@@ -71,7 +71,7 @@ Partial Class SplashScreen1
         Me.Version.Name = "Version"
         Me.Version.Size = New System.Drawing.Size(241, 20)
         Me.Version.TabIndex = 1
-        Me.Version.Text = "Versión 1.0.0.0"
+        Me.Version.Text = "Versión {0}.{1}.{2}.{3}"
         '
         'Copyright
         '

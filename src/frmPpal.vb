@@ -33,6 +33,10 @@ Public Class frmPpal
                 Exit Sub
             End If
             btnCancela.Visible = True
+            ' Process and the menus stay off while DoEvents pumps clicks, so no second run starts.
+            Button1.Enabled = False
+            ToolStrip1.Enabled = False
+            MenuStrip1.Enabled = False
             ejecutar = True
             ' Lets btnCancela paint before the long loop starts.
             My.Application.DoEvents()
@@ -117,6 +121,9 @@ Public Class frmPpal
             End If
             ProgressBar1.Value = 0
             btnCancela.Visible = False
+            Button1.Enabled = True
+            ToolStrip1.Enabled = True
+            MenuStrip1.Enabled = True
             lblBar.Text = ""
         Else
             MsgBox(My.Resources.archInexistente)
@@ -215,8 +222,8 @@ Public Class frmPpal
         My.Application.DoEvents()
     End Sub
     'sub que cancela la ejecucion
-    Private Sub btnCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancela.Click
-        ' ejecutar stops the loops before the next storm; estado is handed to the generator for
+    Private Sub btnCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancela.Click, MyBase.FormClosing
+        ' Closing the form cancels too. ejecutar stops the loops before the next storm; estado is handed to the generator for
         ' the storm already running.
         ejecutar = False
         tormenta.estado = False

@@ -43,17 +43,18 @@ Public Class padf
                     'Leo las siguiente líneas hasta que encuentro el caracter '='
                     linea = inputFile.ReadLine
                     Do Until linea.StartsWith("=")
-                        ' Space is tried before tab, and lines with neither are skipped. Only the
-                        ' first two fields are read.
+                        ' Space is tried before tab, and lines with neither, blank ones too, are
+                        ' skipped. Repeated separators count as one; only the first two fields are
+                        ' read.
                         If linea.Contains(" ") Then
-                            datosLinea = linea.Split(New Char() {" "c})
+                            datosLinea = linea.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                             curva.addValor(Double.Parse(datosLinea(0)), Double.Parse(datosLinea(1)), 0)
                         ElseIf linea.Contains(ControlChars.Tab) Then
-                            datosLinea1 = linea.Split(New Char() {ControlChars.Tab})
+                            datosLinea1 = linea.Split(New Char() {ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                             curva.addValor(Double.Parse(datosLinea1(0)), Double.Parse(datosLinea1(1)), 0)
                         End If
                         linea = inputFile.ReadLine
-                        If linea = Nothing Then
+                        If linea Is Nothing Then
                             Continua = False
                             Exit Do
                         End If

@@ -27,6 +27,15 @@ Public Class FrmPpalTests
     End Sub
 
     <Fact>
+    Public Sub CerrarLaVentanaCancelaLaEjecucion()
+        Dim f As New frmPpal
+        Dim gen As GeneraTormenta = GetType(frmPpal).GetProperty("tormenta", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+        Llama(f, "OnFormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Cierra(f)
+        Assert.False(gen.estado)
+    End Sub
+
+    <Fact>
     Public Sub LoadShpDimensionaLaMallaYDxLaRecalcula()
         Dim shp As String = ShapePoligono(Carpeta, 0, 0, 0.05, 0, 0.05, 0.05, 0, 0.05)
         Dim f As New frmPpal

@@ -11,6 +11,13 @@ Public Class PadfTests
         Assert.Equal({60.0, 100, 0.25, 1, 80, 50, 60}, Describe(curvas.getCurva(1)))
         Assert.Equal({120.0, 50, 0.3, 1, 90, 10, 70, 100, 40}, Describe(curvas.getCurva(2)))
         Assert.Equal(0, New padf().leePADF(IO.Path.Combine(Carpeta, "no-existe.dat")).getCount)
+        ' Blank lines and spaces around or between the two numbers are read past.
+        texto = String.Join(vbLf, "=", "Duracion: 60", "TR: 10", "CV(TR): 0.2", "1  60", "", " 10 50 ", "",
+                            "=", "Duracion: 60", "TR: 100", "CV(TR): 0.25", "1 80", "50" & vbTab & "60 ")
+        curvas = New padf().leePADF(Archivo(Carpeta, "curvas.dat", texto))
+        Assert.Equal(2, curvas.getCount)
+        Assert.Equal({60.0, 10, 0.2, 1, 60, 10, 50}, Describe(curvas.getCurva(0)))
+        Assert.Equal({60.0, 100, 0.25, 1, 80, 50, 60}, Describe(curvas.getCurva(1)))
     End Sub
 
     ' Duration, TR, CV, then area and depth of each point.
