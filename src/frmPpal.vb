@@ -223,8 +223,8 @@ Public Class frmPpal
     End Sub
     'sub que cancela la ejecucion
     Private Sub btnCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancela.Click, MyBase.FormClosing
-        ' Closing the form cancels too. ejecutar stops the loops before the next storm; estado is handed to the generator for
-        ' the storm already running.
+        ' Closing the form cancels too. ejecutar stops the loops before the next storm; estado
+        ' is handed to the generator for the storm already running.
         ejecutar = False
         tormenta.estado = False
     End Sub
