@@ -243,7 +243,7 @@ Public Class frmPpal
         ' This path and the license check are relative to the current directory, not the
         ' executable's folder.
         hp.HelpNamespace = System.IO.Directory.GetCurrentDirectory & "\" & My.Resources.ArchivoAyuda
-        hp.SetHelpKeyword(Me, 1000.ToString)
+        hp.SetHelpKeyword(Me, MyHeaderFile.Uso.ToString)
         hp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         'aqui verifica la licencia
         If Not System.IO.File.Exists("ACUERDO DE LICENCIA.rtf") Then
@@ -372,7 +372,7 @@ Public Class frmPpal
                 Me.Text = "WELTEZO - Lluvia NH | " & System.IO.Path.GetFileName(arch)
 
             Case ToolStripButton3.GetHashCode, AyudaToolStripMenuItem1.GetHashCode
-                Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.TopicId, 1000.ToString)
+                Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.TopicId, MyHeaderFile.Uso.ToString)
 
             Case ToolStripButton4.GetHashCode, AcercaDeWELTEZOLluviaToolStripMenuItem.GetHashCode
                 Dim AboutBox1 As Form = My.Forms.AboutBox1
