@@ -29,7 +29,7 @@ Public Class frmPpal
             ' An empty result means the dialog was cancelled or the name lacked .ame.
             ameSalida = ArchivoSalida({".ame"}, My.Resources.ame & " (*.ame) | *.ame")
             If ameSalida = "" Then
-                MsgBox(My.Resources.ResourceManager.GetString("faltaArchivo"))
+                MsgBox(My.Resources.faltaArchivo)
                 Exit Sub
             End If
             btnCancela.Visible = True
