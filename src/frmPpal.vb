@@ -203,8 +203,7 @@ Public Class frmPpal
         SaveFileDialog1.Filter = filtro
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
-        Dim llc As Integer = SaveFileDialog1.FileName.Length
-        If llc > 0 Then
+        If SaveFileDialog1.FileName.Length > 0 Then
             For i As Integer = 0 To filext.Length - 1
                 ' Unlike ArchivoEntrada, this extension check is case-sensitive, so a name ending
                 ' ".AME" returns "".
@@ -375,8 +374,7 @@ Public Class frmPpal
                 Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.TopicId, MyHeaderFile.Uso.ToString)
 
             Case ToolStripButton4.GetHashCode, AcercaDeWELTEZOLluviaToolStripMenuItem.GetHashCode
-                Dim AboutBox1 As Form = My.Forms.AboutBox1
-                AboutBox1.ShowDialog()
+                My.Forms.AboutBox1.ShowDialog()
             Case SalirToolStripMenuItem.GetHashCode
                 End
         End Select
