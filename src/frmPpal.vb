@@ -73,7 +73,7 @@ Public Class frmPpal
                 tormenta.curva = curvas.getCurva(q)
                 ' Reciprocal of the return period, split evenly across the storms at the generator
                 ' call. Example: TR 50 with 100 storms gives 0.02 per year and 0.0002 per storm.
-                Dim TR As Object = 1 / curvas.getCurva(q).valorTR
+                Dim frecuencia As Double = 1 / curvas.getCurva(q).valorTR
                 For t As Integer = 0 To nTor - 1
                     ' The storm counter shown is zero-based.
                     lblBar.Text = My.Resources.procesando & " " & (q * nTor + t) & " de " & (nTR * nTor)
@@ -82,7 +82,7 @@ Public Class frmPpal
                     ' PesoAvance.
                     If ejecutar Then
                         Dim inicio As Date = Date.Now
-                        Dim ns As EscenarioNormal = tormenta.generaTormenta(shp, nx, ny, TR / nTor, tormenta.curva.valorCV, nSim, "Lluvia_Duracion" & curvas.getCurva(q).duracion & "_TR" & curvas.getCurva(q).valorTR & "_Tormenta" & t)
+                        Dim ns As EscenarioNormal = tormenta.generaTormenta(shp, nx, ny, frecuencia / nTor, tormenta.curva.valorCV, nSim, "Lluvia_Duracion" & curvas.getCurva(q).duracion & "_TR" & curvas.getCurva(q).valorTR & "_Tormenta" & t)
                         ' A Nothing scenario is neither written nor drawn, and the time label
                         ' keeps its previous text.
                         If Not IsNothing(ns) Then
