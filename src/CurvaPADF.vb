@@ -31,7 +31,7 @@ Public Class CurvaPADF
     Public datosPA() As datoAPH
     Dim elementos As Integer = -1
 
-    Public Function Interpola(ByVal Area As Double, ByVal fila As Fila)
+    Public Function Interpola(ByVal Area As Double, ByVal fila As Fila) As Double
 
         ' Isohyets are derived lazily. A first isohyet of 0 means corrigeCurva has not run yet,
         ' because addValor leaves isoyeta at 0.

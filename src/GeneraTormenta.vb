@@ -106,12 +106,12 @@ Public Class GeneraTormenta
     ''' Returns a normal draw with mean media and standard deviation media·cv. For example, media 50
     ''' and cv 0.2 give a spread of 10.
     ''' </summary>
-    Public Function GeneraDesviacionNormal(ByVal media As Double, ByVal cv As Double)
-        Dim rnd1, rnd2, unif As Double
+    Public Function GeneraDesviacionNormal(ByVal media As Double, ByVal cv As Double) As Double
+        Dim rnd1, rnd2, normalEstandar As Double
         rnd1 = 1 - Rnd()
         rnd2 = Rnd()
         ' Box–Muller gives a standard normal value from two uniform draws.
-        unif = Sqrt(-2 * Log(rnd1)) * Cos(2 * PI * rnd2)
-        Return media * (1 + unif * cv)
+        normalEstandar = Sqrt(-2 * Log(rnd1)) * Cos(2 * PI * rnd2)
+        Return media * (1 + normalEstandar * cv)
     End Function
 End Class
