@@ -33,10 +33,6 @@ Public Class frmPpal
                 Exit Sub
             End If
             btnCancela.Visible = True
-            ' Process and the menus stay off while DoEvents pumps clicks, so no second run starts.
-            Button1.Enabled = False
-            ToolStrip1.Enabled = False
-            MenuStrip1.Enabled = False
             ejecutar = True
             ' Lets btnCancela paint before the long loop starts.
             My.Application.DoEvents()
@@ -52,6 +48,11 @@ Public Class frmPpal
             Dim nTor As Integer = txtNoDeTormentas.Text
             Dim nx As Integer = txtNx.Text
             Dim ny As Integer = txtNy.Text
+            ' Process and the menus stay off while DoEvents pumps clicks, so no second run starts.
+            ' They go off only after the boxes are read, so a bad number does not leave them off.
+            Button1.Enabled = False
+            ToolStrip1.Enabled = False
+            MenuStrip1.Enabled = False
             Dim cs As ColorStructure = ColorStructure.DefaultStructure(255)
             ' baseMetadatos reads hdr, which only loadShp sets, so the shape must have come
             ' through loadShp.
